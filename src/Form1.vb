@@ -10,6 +10,12 @@ Public Class Form1
         AddHandler Load, AddressOf Form1_Load
     End Sub
 
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        WritePartCount()
+        WritePartPower()
+        WriteBlastPos()
+    End Sub
+
     Sub WriteBlastPos()
 
         ' A position of 0,0 means no point was picked, so a click exactly at the top-left corner
