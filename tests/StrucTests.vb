@@ -17,8 +17,8 @@ Public Class StrucTests
     <Fact>
     Sub LineAlongRowStopsInThirdBox()
         Dim lStruc As New clsStruc()
-        ' Power 300 falls to 0 in the third box.
-        Dim ofLine As clsLine = AddLine(lStruc, 25, 300)
+        ' Power 250 falls below 0 in the third box.
+        Dim ofLine As clsLine = AddLine(lStruc, 25, 250)
 
         lStruc.CheckIntersect()
 
