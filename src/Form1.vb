@@ -51,10 +51,8 @@ Public Class Form1
         Dim Visobject As Object
 
 
-        Dim lObjects As SortedList = lStruc.l_Objects
-
-        Dim lBoxes As SortedList = New SortedList
-        Dim lLines As SortedList = New SortedList
+        Dim lBoxes As SortedList
+        Dim lLines As SortedList
 
         ' Lines are drawn before boxes, so boxes appear on top of them.
         lLines = lStruc.GetLines()
