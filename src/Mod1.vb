@@ -6,6 +6,6 @@ Module Mod1
     ''' </summary>
     Function Rad(ByVal grad As Single) As Single
         Rad = CSng(grad * (Math.PI / 180))
-End Function
+    End Function
 
 End Module
